@@ -571,16 +571,16 @@ Public Class Butler
             Dim prop As System.Management.PropertyData = props.Current
             If prop.Name = "EventType" Then
 
-                ' Only removal (2) and docking (3) trigger checks; arrival and configuration
-                ' changes do nothing here.
+                ' Only arrival (2) and removal (3) trigger checks; configuration changes and
+                ' docking do nothing here.
                 Select Case prop.Value
-                    Case 1 ' device arrival
-                    Case 2 ' device removal
+                    Case 1 ' config changed
+                    Case 2 ' device arrival
                         CheckHidDevice()
                         CheckBootDevice()
-                    Case 3 ' docking 
+                    Case 3 ' device removal
                         CheckHidDevice()
-                    Case 4 ' config changed
+                    Case 4 ' docking
                 End Select
             End If
         Loop
@@ -616,13 +616,14 @@ Public Class Butler
 
                 _Model = "SMSB-M21T-3G"
 
-                Raise(UsbAttachedEvent, New Object() {Me, New EventArgs})
-
                 _Manufacturer = myHiddevice.GetManufacturer
                 ' A Minor value of 12 gives 1.2. The comma is replaced so that cultures with a
                 ' comma decimal separator still yield "1.2".
                 _FirmwareVersion = (myHiddevice.ReleaseNumber.Minor / 10).ToString.Replace(",", ".")
                 _HardwareVersion = myHiddevice.ReleaseNumber.Major
+
+                ' Raised once the device's details are set, so that listeners can read them.
+                Raise(UsbAttachedEvent, New Object() {Me, New EventArgs})
 
                 ' Set last, because MainLoop serves requests only once this is True.
                 HidAttacchedflag = True
@@ -886,19 +887,14 @@ Public Class Butler
 
         Dim tmp As Single = 0
         ' buf(3) is used as a character, while buf(4) and buf(5) are joined as decimal text. For
-        ' example, 45, 12 and 5 build "-12,5", read as -12.5; the comma form is tried first, then
-        ' the dot form.
-        If Single.TryParse(Chr(buf(3)) & buf(4) & "," & buf(5), tmp) Then
-            _Temperature = tmp
-        ElseIf Single.TryParse(Chr(buf(3)) & buf(4) & "." & buf(5), tmp) Then
+        ' example, 45, 12 and 5 build "-12.5", read as -12.5 whatever the culture's decimal mark.
+        If Single.TryParse(Chr(buf(3)) & buf(4) & "." & buf(5), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, tmp) Then
             _Temperature = tmp
         End If
 
         Dim tmp2 As Single = 0
-        If Single.TryParse(buf(6) & ",0", tmp2) Then
+        If Single.TryParse(buf(6) & ".0", Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, tmp2) Then
             ' The byte is in tenths: 123 gives 12.3.
-            _Voltage = tmp2 / 10
-        ElseIf Single.TryParse(buf(6) & ".0", tmp2) Then
             _Voltage = tmp2 / 10
         End If
 
@@ -906,7 +902,7 @@ Public Class Butler
 
         'Input Stringa dal buffer       
         Dim tempString As Byte() = New Byte(15) {}
-        BlockCopy(buf, 7, tempString, 0, 15)
+        BlockCopy(buf, 8, tempString, 0, 15)
 
         _Imei = BytestoString(tempString)
 
@@ -934,9 +930,7 @@ Public Class Butler
         Dim cTmp As Single = 0
         ' The second byte is joined as decimal text, not scaled: 5 and 20 give 5.20, and 5 and 2
         ' give 5.2.
-        If Single.TryParse(buf(61) & "," & buf(62), cTmp) Then
-            _Credit = cTmp
-        ElseIf Single.TryParse(buf(61) & "." & buf(62), cTmp) Then
+        If Single.TryParse(buf(61) & "." & buf(62), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, cTmp) Then
             _Credit = cTmp
         End If
 
@@ -1248,6 +1242,8 @@ Public Class Butler
                         Do
                             If HidAttacchedflag = False Then
                                 result.Success = False
+                                ' The last page read must not stand for this one.
+                                tmpR = New ReadEepromResult(False)
                                 Exit Do
                             End If
                             tmpR = Await HidReadEeprom(i)
@@ -1319,6 +1315,8 @@ Public Class Butler
                         Do
                             If HidAttacchedflag = False Then
                                 result.Success = False
+                                ' The last page read must not stand for this one.
+                                tmpR = New ReadEepromResult(False)
                                 Exit Do
                             End If
                             tmpR = Await HidReadEeprom(i)

@@ -1118,3 +1118,33 @@ Public Class ClassStatus
     End Function
 
 End Class
+
+
+''' <summary>
+''' Splits 16-bit values into the two bytes that the box's reports carry, high byte first, and
+''' joins them back.
+''' </summary>
+Module ByteConversion
+
+    ''' <summary>
+    ''' Bits 8 to 15, so &amp;H5080 gives &amp;H50, and a negative Short gives its two's complement
+    ''' high byte: -5 gives &amp;HFF.
+    ''' </summary>
+    Function HighByte(value As Integer) As Byte
+        Return CByte((value >> 8) And &HFF)
+    End Function
+
+    ''' <summary>
+    ''' Bits 0 to 7, so &amp;H5080 gives &amp;H80 and -5 gives &amp;HFB.
+    ''' </summary>
+    Function LowByte(value As Integer) As Byte
+        Return CByte(value And &HFF)
+    End Function
+
+    ''' <summary>
+    ''' The reverse of HighByte and LowByte: 1 and 2 give 258.
+    ''' </summary>
+    Function BytesToWord(high As Byte, low As Byte) As Integer
+        Return (CInt(high) << 8) Or low
+    End Function
+End Module

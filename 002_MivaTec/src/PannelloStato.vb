@@ -467,4 +467,8 @@ Public Class PannelloStato
 
         End Using
     End Sub
+
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
+        Me.DataGridView1.Rows.Clear()
+    End Sub
 End Class

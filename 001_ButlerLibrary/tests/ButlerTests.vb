@@ -172,6 +172,23 @@ Public Class ButlerTests
     End Sub
 
     <Fact>
+    Public Sub PinRequestAsksForThePinAndSendsIt()
+        Box.SimStatus = 4
+        Attach()
+        Dim dialog As MivaTec.DialogPinCode = Nothing
+        Assert.True(SpinWait.SpinUntil(Function()
+                                           dialog = Application.OpenForms.OfType(Of MivaTec.DialogPinCode).FirstOrDefault
+                                           Return dialog IsNot Nothing
+                                       End Function, Patience))
+        dialog.Invoke(Sub()
+                          Assert.Equal("3", dialog.Controls("LabelAttempts").Text)
+                          dialog.Controls("TextBoxPin").Text = "1234"
+                          dialog.AcceptButton.PerformClick()
+                      End Sub)
+        Assert.True(SpinWait.SpinUntil(Function() Box.SimStatus = 3, Patience))
+    End Sub
+
+    <Fact>
     Public Sub DebugTextReachesDebugReceived()
         Encoding.ASCII.GetBytes("Relay on by SMS", 0, 15, Box.Memory, 501 * 64)
         Dim seen As New ManualResetEventSlim

@@ -419,7 +419,7 @@ Public Class PannelloStato
 
     Public Sub WriteDebug(text As String)
         ' CRLF is replaced first so that a pair becomes one space rather than two; each entry must
-        ' stay on one unwrapped 16-pixel row.
+        ' stay on one unwrapped 18-pixel row.
         text = text.Replace(vbCrLf, " ")
         text = text.Replace(vbCr, " ")
         text = text.Replace(vbLf, " ")

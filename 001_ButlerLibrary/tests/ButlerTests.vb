@@ -71,15 +71,12 @@ Public Class ButlerTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ReadEepromLoadsEveryPage()
-        For i As Integer = 0 To Box.Memory.Length - 1
-            Box.Memory(i) = CByte(i Mod 253)
-        Next
-        Dim last As Integer = -1
+    ''' <summary>
+    ''' Reads the box's whole memory and returns what SettingsLoaded brings.
+    ''' </summary>
+    Private Function ReadAll() As Butler.ClassReadData
         Dim loaded As Butler.ClassReadData = Nothing
         Dim done As New ManualResetEventSlim
-        AddHandler B.ProgressChanged, Sub(s, e) last = e.ProgressValue
         AddHandler B.SettingsLoaded, Sub(s, e)
                                          loaded = e
                                          done.Set()
@@ -87,6 +84,17 @@ Public Class ButlerTests
         Attach()
         B.ReadEeprom()
         Assert.True(done.Wait(Patience))
+        Return loaded
+    End Function
+
+    <Fact>
+    Public Sub ReadEepromLoadsEveryPage()
+        For i As Integer = 0 To Box.Memory.Length - 1
+            Box.Memory(i) = CByte(i Mod 253)
+        Next
+        Dim last As Integer = -1
+        AddHandler B.ProgressChanged, Sub(s, e) last = e.ProgressValue
+        Dim loaded As Butler.ClassReadData = ReadAll()
         Assert.True(loaded.Success)
         Assert.Equal(511, last)
         Assert.Equal(Box.Memory, loaded.ToByteArray)
@@ -94,19 +102,10 @@ Public Class ButlerTests
 
     <Fact>
     Public Sub UnpluggingDuringAReadFailsIt()
-        Dim loaded As Butler.ClassReadData = Nothing
-        Dim done As New ManualResetEventSlim
         AddHandler B.ProgressChanged, Sub(s, e)
                                           If e.ProgressValue = 100 Then Box.Unplug()
                                       End Sub
-        AddHandler B.SettingsLoaded, Sub(s, e)
-                                         loaded = e
-                                         done.Set()
-                                     End Sub
-        Attach()
-        B.ReadEeprom()
-        Assert.True(done.Wait(Patience))
-        Assert.False(loaded.Success)
+        Assert.False(ReadAll().Success)
     End Sub
 
     Private Function WriteFull(admin As Boolean) As Byte()

@@ -34,6 +34,8 @@ Public Class MainForm
 
     Private Sub MainForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Device.StopMonitor()
+        ' The loop's last messages must not reach this form once its window is gone.
+        Device = Nothing
     End Sub
 
     Private Sub Device_Status(sender As Object, e As EventArgs) Handles Device.UsbAttached, Device.StatusReceived
@@ -58,7 +60,8 @@ Public Class MainForm
     End Sub
 
     Private Sub Device_DebugReceived(sender As Object, e As Butler.ClassDebug) Handles Device.DebugReceived
-        StatusPanel.WriteDebug(e.DebugString)
+        ' Only the box's own log text; the per-command trace is Detailed.
+        If e.DebugErrorMode = Butler.ClassDebug.ErrorLevel.Normal Then StatusPanel.WriteDebug(e.DebugString)
     End Sub
 
     Private Sub Status_ReleToggleClick(sender As Object, e As EventArgs) Handles StatusPanel.ReleToggleClick

@@ -939,6 +939,9 @@ Public Class Butler
         ' When SimStatus is 4, a modal PIN dialog opens on the loop thread, and the loop waits
         ' until it closes. This repeats on every status read while the value stays 4.
         If _SimStatus = 4 Then
+            ' Creating the dialog installs a Windows Forms context on this thread and Mono leaves it
+            ' there, so the loop's next Await would resume on another thread; it is set back below.
+            Dim loopContext As SynchronizationContext = SynchronizationContext.Current
             Using frmPincode = New DialogPinCode
                 frmPincode.Localization = DialogPinCode.Languages.English
                 frmPincode.PinAttempts = _PinPukAttemps
@@ -954,6 +957,7 @@ Public Class Butler
                     SetPinCode(frmPincode.PinCode)
                 End If
             End Using
+            SynchronizationContext.SetSynchronizationContext(loopContext)
         End If
     End Sub
 

@@ -185,6 +185,7 @@ Public Class ButlerTests
                           dialog.AcceptButton.PerformClick()
                       End Sub)
         Assert.True(SpinWait.SpinUntil(Function() Box.SimStatus = 3, Patience))
+        Assert.True(SpinWait.SpinUntil(Function() B.GetPinCodeRequestStatus(), Patience))
     End Sub
 
     <Fact>

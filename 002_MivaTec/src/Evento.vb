@@ -111,7 +111,7 @@ Friend Class Evento
     Private Sub TextBox12_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress, TextBox2.KeyPress
         ' Only printable ASCII and backspace are typed in, so control shortcuts such as Ctrl+V are
         ' dropped too.
-        If (Asc(e.KeyChar) >= 32 AndAlso Asc(e.KeyChar) <= Asc("~")) Or e.KeyChar = vbBack Then
+        If (AscW(e.KeyChar) >= 32 AndAlso AscW(e.KeyChar) <= AscW("~")) Or e.KeyChar = vbBack Then
             e.Handled = False
         Else
             e.Handled = True
@@ -123,7 +123,7 @@ Friend Class Evento
         ' Pasted text skips KeyPress, so anything outside 32-126 is removed here before the ASCII
         ' getters encode it, where it would become '?'.
         For Each c As Char In txt
-            If Not (Asc(c) >= 32 And Asc(c) <= 126) Then
+            If Not (AscW(c) >= 32 And AscW(c) <= 126) Then
                 txt = txt.Replace(c, "")
             End If
         Next

@@ -39,7 +39,9 @@ Module LocalizationXml
             End If
         Next
         Dim docIn As XmlDocument = New XmlDocument
-        docIn.Load(Asm.GetManifestResourceStream(resName))
+        Using stream As IO.Stream = Asm.GetManifestResourceStream(resName)
+            docIn.Load(stream)
+        End Using
         Dim Strs As XmlNodeList = docIn.GetElementsByTagName(Lang)
         Dim LocStrings As List(Of String) = New List(Of String)
         For Each str As XmlNode In Strs

@@ -244,6 +244,8 @@ Public Class PannelloStato
             ' Quality is inverted from ber, e.g. ber 2 shows "Q:7/9"; a ber outside 0 to 9 omits
             ' the quality part.
             SignalQ = ", Q:" & CStr(9 - ber) & "/9, "
+        Else
+            SignalQ = ", "
         End If
 
 
@@ -359,9 +361,9 @@ Public Class PannelloStato
 
     WriteOnly Property Firmware As String
         Set(value As String)
-            ' The value must be a numeric string, because CSng throws InvalidCastException
-            ' otherwise.
-            Label11FirmwareValue.Text = CSng(value).ToString("F1", CultureInfo.InvariantCulture)
+            ' The value must be a numeric string with '.' as the decimal mark, whatever the
+            ' culture, because Single.Parse throws FormatException otherwise.
+            Label11FirmwareValue.Text = Single.Parse(value, CultureInfo.InvariantCulture).ToString("F1", CultureInfo.InvariantCulture)
         End Set
     End Property
 

@@ -16,6 +16,11 @@ Public Class Switch
     ''' </summary>
     Dim currentImage As Image = ImageOff
 
+    ''' <summary>
+    ''' The grey copy made on the last disable, disposed when the next one replaces it.
+    ''' </summary>
+    Dim disabledImage As Image
+
     Dim Swstat As Boolean
 
     Public Event SwitchChanged(ByVal sender As System.Object,
@@ -119,7 +124,9 @@ Public Class Switch
     Private Sub Switch_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
         If Enabled = False Then
             ' This greys whichever image is current, including a highlighted one.
-            currentImage = ConvertToGrayscale(CType(currentImage, Bitmap))
+            If disabledImage IsNot Nothing Then disabledImage.Dispose()
+            disabledImage = ConvertToGrayscale(CType(currentImage, Bitmap))
+            currentImage = disabledImage
             Refresh()
         Else
             ' Reassigning Checked restores the coloured plain image.
@@ -134,9 +141,9 @@ Public Class Switch
         For y = 0 To bmp.Height - 1
             For x = 0 To bmp.Width - 1
                 Dim c As Color = source.GetPixel(x, y)
-                ' A plain average, so R=200, G=100, B=0 gives 100.
+                ' A plain average, so R=200, G=100, B=0 gives 100; the alpha is kept.
                 Dim luma As Integer = CInt((Convert.ToInt32(c.R) + Convert.ToInt32(c.G) + Convert.ToInt32(c.B)) / 3)
-                bmp.SetPixel(x, y, Color.FromArgb(luma, luma, luma))
+                bmp.SetPixel(x, y, Color.FromArgb(c.A, luma, luma, luma))
             Next
         Next
 

@@ -26,6 +26,20 @@ Public Class PannelloStatoTests
     End Sub
 
     <Fact>
+    Public Sub FirmwareReadsTheSameUnderACommaCulture()
+        Dim before As Globalization.CultureInfo = Globalization.CultureInfo.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Using p As New PannelloStato
+                p.Firmware = "1.2"
+                Assert.Equal("1.2", Ctl(p, "Label11FirmwareValue").Text)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = before
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OperatorNamesComeFromTheTable()
         Using p As New PannelloStato
             p.Operator = 22201

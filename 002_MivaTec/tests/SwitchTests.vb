@@ -19,4 +19,17 @@ Public Class SwitchTests
             Assert.Equal(2, raised)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub DisablingKeepsTheTransparentParts()
+        Using f As New Form With {.BackColor = Color.White}, sw As New Switch
+            f.Controls.Add(sw)
+            sw.Enabled = False
+            Using shot As New Bitmap(sw.Width, sw.Height)
+                sw.DrawToBitmap(shot, New Rectangle(0, 0, sw.Width, sw.Height))
+                ' The switch image is transparent all over, so the parent's white shows through.
+                Assert.Equal(Color.White.ToArgb, shot.GetPixel(10, 10).ToArgb)
+            End Using
+        End Using
+    End Sub
 End Class

@@ -63,9 +63,11 @@ Namespace HidSharp
         Private ReadOnly box As SimulatedBox
         Friend ReadOnly InputReports As New ConcurrentQueue(Of Byte())
         Private writeHeader As Byte()
+        Private closed As Boolean
 
         Friend Sub New(box As SimulatedBox)
             Me.box = box
+            Threading.Interlocked.Increment(box.OpenStreamCount)
         End Sub
 
         Public Sub Write(buffer As Byte())
@@ -81,6 +83,9 @@ Namespace HidSharp
         Public Sub Dispose() Implements IDisposable.Dispose
             While InputReports.TryDequeue(Nothing)
             End While
+            If closed Then Return
+            closed = True
+            Threading.Interlocked.Decrement(box.OpenStreamCount)
         End Sub
     End Class
 

@@ -53,6 +53,16 @@ Namespace UsbStandIns
         ''' </summary>
         Public ReadOnly Property Memory As Byte() = New Byte(32767) {}
 
+        ''' <summary>
+        ''' HID streams opened on the box and not yet closed, as the system counts their handles.
+        ''' </summary>
+        Public ReadOnly Property OpenStreams As Integer
+            Get
+                Return OpenStreamCount
+            End Get
+        End Property
+        Friend OpenStreamCount As Integer
+
         Private _IsPlugged As Boolean = True
         Public ReadOnly Property IsPlugged As Boolean
             Get

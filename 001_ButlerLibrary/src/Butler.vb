@@ -489,6 +489,7 @@ Public Class Butler
     End Sub
 
     Private myHiddevice As HidDevice
+    Private ReadOnly DeviceLock As New Object
     Private HidAttacchedflag As Boolean
     Private ReadEepromFlag As Boolean
     Private WriteEepromFlag As Boolean
@@ -598,6 +599,10 @@ Public Class Butler
     ''' </summary>
     Private Function CheckHidDevice() As HidSharp.HidDevice
         On Error Resume Next
+        ' The watcher's thread and the loop's tasks both call this, so one caller at a time reads
+        ' and sets the device and the attach flag. Monitor is used, not SyncLock, so that On Error
+        ' Resume Next still goes on line by line and always reaches Exit.
+        Threading.Monitor.Enter(DeviceLock)
         myHiddevice = DeviceList.Local.GetHidDevices(vendorID:=&H4D8, productID:=&HF079).FirstOrDefault
 
         If myHiddevice IsNot Nothing Then
@@ -635,6 +640,7 @@ Public Class Butler
             End If
         End If
 
+        Threading.Monitor.Exit(DeviceLock)
         Return myHiddevice
     End Function
 
@@ -652,54 +658,62 @@ Public Class Butler
 
     ''' <summary>
     ''' Sends one command report and waits up to timeout for an input report. Returns False when the
-    ''' device cannot be opened or no reply comes in time.
+    ''' device is missing or cannot be opened, or no reply comes in time; errors are sent out as
+    ''' Verbose debug text. The stream is closed in every case.
     ''' </summary>
     Private Function HidSendCommand(command As UsbCommands, Optional parameters As Byte() = Nothing, Optional timeout As Integer = 2) As Task(Of Boolean)
         Return Task.Factory.StartNew(Function()
                                          Dim device As HidDevice = CheckHidDevice()
-                                         Dim report As HidSharp.Reports.ReportDescriptor = device.GetReportDescriptor()
                                          Dim stream As HidStream = Nothing
-                                         ' The buffer is 65 bytes. Index 0 is the report ID (0)
-                                         ' and 1 to 64 are the payload, so the command goes at 1
-                                         ' and parameters start at 2.
-                                         Dim buffer(64) As Byte
-                                         If device.TryOpen(stream) Then
-                                             RaiseDebug(ClassDebug.ErrorLevel.Detailed, "HidDevice is open!")
-                                             buffer(0) = &H0
-                                             buffer(1) = command
-                                             If parameters IsNot Nothing Then
-                                                 For i As Integer = 0 To parameters.Length - 1
-                                                     ' Stops after 63 parameters, filling buffer(2) to
-                                                     ' buffer(64); any further bytes are dropped.
-                                                     If i = buffer.Length - 2 Then
-                                                         Exit For
-                                                     End If
-                                                     buffer(i + 2) = parameters(i)
-                                                 Next
-                                             End If
-                                             RaiseDebug(ClassDebug.ErrorLevel.Detailed, "Writing command: " & Hex(command))
-                                             stream.Write(buffer)
-                                             RaiseDebug(ClassDebug.ErrorLevel.Detailed, "OK!")
-                                             Dim recv As HidSharp.Reports.Input.HidDeviceInputReceiver = report.CreateHidDeviceInputReceiver()
-                                             recv.Start(stream)
-                                             Dim data As HidSharp.Reports.Report = Nothing
-                                             Dim sw As New Stopwatch : sw.Start()
-                                             Do
-                                                 If recv.TryRead(buffer, 0, data) Then
-                                                     ' Byte 1 of the reply decides the result: 1 is
-                                                     ' success, any other value is failure.
-                                                     If buffer(1) = 1 Then
-                                                         Return True
-                                                     Else
-                                                         Return False
-                                                     End If
+                                         Try
+                                             Dim report As HidSharp.Reports.ReportDescriptor = device.GetReportDescriptor()
+                                             ' The buffer is 65 bytes. Index 0 is the report ID (0)
+                                             ' and 1 to 64 are the payload, so the command goes at 1
+                                             ' and parameters start at 2.
+                                             Dim buffer(64) As Byte
+                                             If device.TryOpen(stream) Then
+                                                 RaiseDebug(ClassDebug.ErrorLevel.Detailed, "HidDevice is open!")
+                                                 buffer(0) = &H0
+                                                 buffer(1) = command
+                                                 If parameters IsNot Nothing Then
+                                                     For i As Integer = 0 To parameters.Length - 1
+                                                         ' Stops after 63 parameters, filling buffer(2) to
+                                                         ' buffer(64); any further bytes are dropped.
+                                                         If i = buffer.Length - 2 Then
+                                                             Exit For
+                                                         End If
+                                                         buffer(i + 2) = parameters(i)
+                                                     Next
                                                  End If
-                                             Loop Until sw.Elapsed.Seconds > timeout
-                                             sw.Stop()
-                                         End If
-                                         report = Nothing
+                                                 RaiseDebug(ClassDebug.ErrorLevel.Detailed, "Writing command: " & Hex(command))
+                                                 stream.Write(buffer)
+                                                 RaiseDebug(ClassDebug.ErrorLevel.Detailed, "OK!")
+                                                 Dim recv As HidSharp.Reports.Input.HidDeviceInputReceiver = report.CreateHidDeviceInputReceiver()
+                                                 recv.Start(stream)
+                                                 Dim data As HidSharp.Reports.Report = Nothing
+                                                 Dim sw As New Stopwatch : sw.Start()
+                                                 Do
+                                                     If recv.TryRead(buffer, 0, data) Then
+                                                         ' Byte 1 of the reply decides the result: 1 is
+                                                         ' success, any other value is failure.
+                                                         If buffer(1) = 1 Then
+                                                             Return True
+                                                         Else
+                                                             Return False
+                                                         End If
+                                                     End If
+                                                 Loop Until sw.Elapsed.Seconds > timeout
+                                                 sw.Stop()
+                                             End If
+                                             report = Nothing
+                                             buffer = Nothing
+                                         Catch ex As Exception
+                                             RaiseDebug(ClassDebug.ErrorLevel.Verbose, "Error HidSendCommand : " & ex.Message)
+                                         Finally
+                                             ' Closing the stream also ends the receiver started on it.
+                                             If stream IsNot Nothing Then stream.Close()
+                                         End Try
                                          stream = Nothing
-                                         buffer = Nothing
                                          Return False
                                      End Function)
 
@@ -730,6 +744,7 @@ Public Class Butler
                                                  stream.Write(buffer)
                                                  RaiseDebug(ClassDebug.ErrorLevel.Detailed, "OK!")
                                                  If write_only Then
+                                                     stream.Close()
                                                      returndata.Status = True
                                                      Return returndata
                                                  End If
@@ -829,7 +844,8 @@ Public Class Butler
 
     ''' <summary>
     ''' Writes a page as two reports: a header with command 5 and the offset, then datatowrite as
-    ''' given. True only means both writes were issued; no reply is read.
+    ''' given. True only means both writes were issued; no reply is read. A missing device or a
+    ''' failed write gives False and Verbose debug text, and the stream is closed in every case.
     ''' </summary>
     Private Function HidWriteEeprom(page As Integer, datatowrite As Byte()) As Task(Of Boolean)
         Return Task.Factory.StartNew(Function()
@@ -837,31 +853,37 @@ Public Class Butler
                                          Dim offs As Integer = page * 64
                                          Dim tmpR As New HidResult
                                          Dim device As HidDevice = CheckHidDevice()
-                                         Dim report As HidSharp.Reports.ReportDescriptor = device.GetReportDescriptor()
                                          Dim stream As HidStream = Nothing
-                                         Dim buffer(64) As Byte
-                                         If device.TryOpen(stream) Then
-                                             RaiseDebug(ClassDebug.ErrorLevel.Detailed, "HidDevice is open!")
-                                             buffer(0) = &H0
-                                             buffer(1) = 5
-                                             buffer(2) = ByteConversion.HighByte(offs)
-                                             buffer(3) = ByteConversion.LowByte(offs)
-                                             ' The extra flag byte is set only for page 0, and
-                                             ' only when the write was queued with Admin.
-                                             If offs = 0 Then
-                                                 If WriteFullEepromFlag = True Then
-                                                     buffer(4) = 1
+                                         Try
+                                             Dim report As HidSharp.Reports.ReportDescriptor = device.GetReportDescriptor()
+                                             Dim buffer(64) As Byte
+                                             If device.TryOpen(stream) Then
+                                                 RaiseDebug(ClassDebug.ErrorLevel.Detailed, "HidDevice is open!")
+                                                 buffer(0) = &H0
+                                                 buffer(1) = 5
+                                                 buffer(2) = ByteConversion.HighByte(offs)
+                                                 buffer(3) = ByteConversion.LowByte(offs)
+                                                 ' The extra flag byte is set only for page 0, and
+                                                 ' only when the write was queued with Admin.
+                                                 If offs = 0 Then
+                                                     If WriteFullEepromFlag = True Then
+                                                         buffer(4) = 1
+                                                     End If
                                                  End If
+                                                 stream.Write(buffer)
+                                                 RaiseDebug(ClassDebug.ErrorLevel.Detailed, "OK!")
+                                                 ' MainLoop passes 65 bytes with the report ID at
+                                                 ' index 0, the same layout as the header.
+                                                 stream.Write(datatowrite)
+                                                 returndata = True
+                                             Else
+                                                 returndata = False
                                              End If
-                                             stream.Write(buffer)
-                                             RaiseDebug(ClassDebug.ErrorLevel.Detailed, "OK!")
-                                             ' MainLoop passes 65 bytes with the report ID at
-                                             ' index 0, the same layout as the header.
-                                             stream.Write(datatowrite)
-                                             returndata = True
-                                         Else
-                                             returndata = False
-                                         End If
+                                         Catch ex As Exception
+                                             RaiseDebug(ClassDebug.ErrorLevel.Verbose, "Error HidWriteEeprom : " & ex.Message)
+                                         Finally
+                                             If stream IsNot Nothing Then stream.Close()
+                                         End Try
                                          Return returndata
                                      End Function)
     End Function
@@ -1392,6 +1414,9 @@ Public Class Butler
     ' IDisposable
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
+            ' Ends the loop and the device-change watcher, as StopMonitor does.
+            ThreadStop = True
+            If Watcher IsNot Nothing Then Watcher.Stop()
         End If
         Me.disposedValue = True
     End Sub

@@ -61,11 +61,14 @@ Public Class ButlerTests
     <Fact>
     Public Sub StatusReadsTheSameUnderACommaCulture()
         Dim before As CultureInfo = CultureInfo.DefaultThreadCurrentCulture
-        CultureInfo.DefaultThreadCurrentCulture = New CultureInfo("de-DE")
         Try
-            Attach()
-            WaitForStatus(Function() True)
-            Assert.Equal({21.5F, 12.3F, 12.5F}, {B.Temperature, B.Voltage, B.Credit})
+            ' de-DE has a decimal comma, en-US a thousands comma.
+            For Each name As String In {"de-DE", "en-US"}
+                CultureInfo.DefaultThreadCurrentCulture = New CultureInfo(name)
+                Attach()
+                WaitForStatus(Function() True)
+                Assert.Equal({21.5F, 12.3F, 12.5F}, {B.Temperature, B.Voltage, B.Credit})
+            Next
         Finally
             CultureInfo.DefaultThreadCurrentCulture = before
         End Try
@@ -118,6 +121,7 @@ Public Class ButlerTests
         Attach()
         B.WriteFullEeprom(data, admin)
         Assert.True(done.Wait(Patience))
+        Assert.True(SpinWait.SpinUntil(Function() Box.OpenStreams = 0, Patience))
         Assert.Equal(data.Skip(64).Take(322 * 64), Box.Memory.Skip(64).Take(322 * 64))
         Assert.All(Box.Memory.Skip(323 * 64), Sub(v) Assert.Equal(0, v))
         Return data
@@ -141,6 +145,7 @@ Public Class ButlerTests
         B.RelayToggle()
         WaitForStatus(Function() B.RelayStatus = 1)
         Assert.Equal(1, Box.Relay)
+        Assert.True(SpinWait.SpinUntil(Function() Box.OpenStreams = 0, Patience))
     End Sub
 
     <Fact>
@@ -148,6 +153,8 @@ Public Class ButlerTests
         Attach()
         Assert.True(B.SetAutomaticThreshold(25).Result)
         WaitForStatus(Function() B.ThermostatThresold = 25)
+        Box.Unplug()
+        Assert.False(B.SetAutomaticThreshold(30).Result)
     End Sub
 
     <Fact>
@@ -208,6 +215,8 @@ Public Class ButlerTests
         Assert.True(B.ResetPinCode())
         Assert.All(Box.Memory.Skip(32000).Take(64), Sub(v) Assert.Equal(0, v))
         Assert.Equal(7, Box.Memory(32064))
+        Box.Unplug()
+        Assert.False(B.ResetPinCode())
     End Sub
 
     <Fact>

@@ -9,8 +9,7 @@ Public Class Butler
     Implements IDisposable
 
     ''' <summary>
-    ''' These values go in byte 1 of the output report. HidReadEeprom and HidWriteEeprom write 4 and
-    ''' 5 as literals.
+    ''' These values go in byte 1 of the output report.
     ''' </summary>
     Private Enum UsbCommands As Integer
         BOOT_MODE = &H11
@@ -800,10 +799,7 @@ Public Class Butler
                                              If device.TryOpen(stream) Then
                                                  RaiseDebug(ClassDebug.ErrorLevel.Detailed, "HidDevice is open!")
                                                  buffer(0) = &H0
-                                                 ' Literal 4 matches UsbCommands.READ_EEPROM but is
-                                                 ' written directly, so changing the enum does not
-                                                 ' change it.
-                                                 buffer(1) = 4
+                                                 buffer(1) = UsbCommands.READ_EEPROM
                                                  buffer(2) = ByteConversion.HighByte(offs)
                                                  buffer(3) = ByteConversion.LowByte(offs)
                                                  stream.Write(buffer)
@@ -843,7 +839,7 @@ Public Class Butler
     End Function
 
     ''' <summary>
-    ''' Writes a page as two reports: a header with command 5 and the offset, then datatowrite as
+    ''' Writes a page as two reports: a header with WRITE_EEPROM and the offset, then datatowrite as
     ''' given. True only means both writes were issued; no reply is read. A missing device or a
     ''' failed write gives False and Verbose debug text, and the stream is closed in every case.
     ''' </summary>
@@ -860,7 +856,7 @@ Public Class Butler
                                              If device.TryOpen(stream) Then
                                                  RaiseDebug(ClassDebug.ErrorLevel.Detailed, "HidDevice is open!")
                                                  buffer(0) = &H0
-                                                 buffer(1) = 5
+                                                 buffer(1) = UsbCommands.WRITE_EEPROM
                                                  buffer(2) = ByteConversion.HighByte(offs)
                                                  buffer(3) = ByteConversion.LowByte(offs)
                                                  ' The extra flag byte is set only for page 0, and

@@ -155,11 +155,11 @@ Friend Class Evento
             Select Case value
                 Case EventTypes.Temperature
 
-                    Dim t As Single = 80
+                    Dim t As Single = Tmax
                     Do
                         ComboBox1.Items.Add(t.ToString("0.0°C"))
                         t -= 0.5F
-                    Loop While t >= -20
+                    Loop While t >= Tmin
 
                     ' The list runs from 80.0°C down to -20.0°C in 0.5 steps, 201 entries, so
                     ' index 110 is 80 - 110 * 0.5 = 25.0°C.

@@ -359,12 +359,11 @@ Public Class Butler
                 ''' previous contents. Non-ASCII characters are encoded as '?'.
                 ''' </summary>
                 Private Sub StringToByte16(srcvalue As String, destarray() As Byte)
-                    Dim value_to_write As String = srcvalue
-                    Dim byte_to_write As Integer = value_to_write.Length
-                    If value_to_write.Length > 16 Then
+                    Dim byte_to_write As Integer = srcvalue.Length
+                    If srcvalue.Length > 16 Then
                         byte_to_write = 16
                     End If
-                    Buffer.BlockCopy(Encoding.ASCII.GetBytes(value_to_write), 0, destarray, 0, byte_to_write)
+                    Buffer.BlockCopy(Encoding.ASCII.GetBytes(srcvalue), 0, destarray, 0, byte_to_write)
                 End Sub
 
                 Public Property Name As String
@@ -847,7 +846,6 @@ Public Class Butler
         Return Task.Factory.StartNew(Function()
                                          Dim returndata As Boolean
                                          Dim offs As Integer = page * 64
-                                         Dim tmpR As New HidResult
                                          Dim device As HidDevice = CheckHidDevice()
                                          Dim stream As HidStream = Nothing
                                          Try
@@ -1319,7 +1317,7 @@ Public Class Butler
                         Raise(ProgressChangedEvent, New Object() {Me, New ClassProgress(i, 322)})
                     Next
                     sw.Stop()
-                    Dim tmpR As Boolean = Await HidSendCommand(UsbCommands.APPLY)
+                    Await HidSendCommand(UsbCommands.APPLY)
                     Raise(SettingsWritedEvent, New Object() {Me, New EventArgs})
                     WriteEepromFlag = False
                 End If

@@ -847,12 +847,12 @@ Public Class ClassStatus
         Dim TempSensors As New NtcSensors
         ' Bytes 1 to 3 hold the internal probe and bytes 4 to 6 the external one.
         TempSensors.NTC1_sym = Chr(databytes1(1))
-        TempSensors.NTC1_int = CInt(databytes1(2))
-        TempSensors.NTC1_dec = CInt(databytes1(3))
+        TempSensors.NTC1_int = databytes1(2)
+        TempSensors.NTC1_dec = databytes1(3)
 
         TempSensors.NTC2_sym = Chr(databytes1(4))
-        TempSensors.NTC2_int = CInt(databytes1(5))
-        TempSensors.NTC2_dec = CInt(databytes1(6))
+        TempSensors.NTC2_int = databytes1(5)
+        TempSensors.NTC2_dec = databytes1(6)
         Return TempSensors
     End Function
 
@@ -861,7 +861,7 @@ Public Class ClassStatus
             ' Byte 7 holds the level only when byte 8, ServiceAvailable, equals 1. Any other
             ' service value gives -1.
             If databytes1(8) = 1 Then
-                Return CInt(databytes1(7))
+                Return databytes1(7)
             End If
             Return -1
         End Get
@@ -870,20 +870,20 @@ Public Class ClassStatus
 
     Public ReadOnly Property ServiceAvailable As Integer
         Get
-            Return CInt(databytes1(8))
+            Return databytes1(8)
         End Get
 
     End Property
 
     Public ReadOnly Property isMessaging As Integer
         Get
-            Return CInt(databytes1(9))
+            Return databytes1(9)
         End Get
     End Property
 
     Public ReadOnly Property isCalling As Integer
         Get
-            Return CInt(databytes1(10))
+            Return databytes1(10)
         End Get
     End Property
 
@@ -911,7 +911,7 @@ Public Class ClassStatus
     Public ReadOnly Property Input1status As Integer
         Get
             If databytes1.Length >= 15 Then
-                Return CInt(databytes1(14))
+                Return databytes1(14)
             End If
             Return 0 'inesistente
         End Get
@@ -919,7 +919,7 @@ Public Class ClassStatus
 
     Public ReadOnly Property Input2status As Integer
         Get
-            Return CInt(databytes1(15))
+            Return databytes1(15)
         End Get
 
 
@@ -927,7 +927,7 @@ Public Class ClassStatus
 
     Public ReadOnly Property Outputstatus As Integer
         Get
-            Return CInt(databytes1(16))
+            Return databytes1(16)
         End Get
     End Property
 
@@ -945,44 +945,44 @@ Public Class ClassStatus
 
     Public ReadOnly Property ModemReady As Integer
         Get
-            Return CInt(databytes1(18))
+            Return databytes1(18)
         End Get
     End Property
 
     Public ReadOnly Property RI As Integer
         Get
-            Return CInt(databytes1(19))
+            Return databytes1(19)
         End Get
     End Property
 
     Public ReadOnly Property RTS As Integer
         Get
-            Return CInt(databytes1(20))
+            Return databytes1(20)
         End Get
     End Property
 
     Public ReadOnly Property CTS As Integer
         Get
-            Return CInt(databytes1(21))
+            Return databytes1(21)
         End Get
 
     End Property
 
     Public ReadOnly Property DSR As Integer
         Get
-            Return CInt(databytes1(22))
+            Return databytes1(22)
         End Get
     End Property
 
     Public ReadOnly Property DCD As Integer
         Get
-            Return CInt(databytes1(23))
+            Return databytes1(23)
         End Get
     End Property
 
     Public ReadOnly Property DTR As Integer
         Get
-            Return CInt(databytes1(24))
+            Return databytes1(24)
         End Get
     End Property
 
@@ -1009,11 +1009,8 @@ Public Class ClassStatus
 
     Public ReadOnly Property IMEI As String
         Get
-            Dim str As String
-            str = System.Text.Encoding.ASCII.GetString(databytes1)
             ' Bytes 28 to 42, fifteen characters, returned as decoded with no NUL trimming.
-            Dim GetMyIMEI As String = str.Substring(28, 15)
-            Return GetMyIMEI
+            Return System.Text.Encoding.ASCII.GetString(databytes1).Substring(28, 15)
         End Get
     End Property
 
@@ -1021,8 +1018,7 @@ Public Class ClassStatus
         Get
             Try
                 ' Bytes 43 to 53.
-                Dim ver As String = System.Text.Encoding.ASCII.GetString(Me.databytes1).Substring(43, 11)
-                Return ver
+                Return System.Text.Encoding.ASCII.GetString(Me.databytes1).Substring(43, 11)
             Catch
 
             End Try
@@ -1039,8 +1035,7 @@ Public Class ClassStatus
     Public ReadOnly Property Curr_Operator As String
         Get
             ' Bytes 55 to 60, with NUL padding trimmed from both ends.
-            Dim str As String = System.Text.Encoding.ASCII.GetString(Me.databytes1).Substring(55, 6)
-            Return str.Trim(Chr(0))
+            Return System.Text.Encoding.ASCII.GetString(Me.databytes1).Substring(55, 6).Trim(Chr(0))
         End Get
 
     End Property

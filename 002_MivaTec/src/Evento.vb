@@ -85,9 +85,7 @@ Friend Class Evento
 
             For Each itm As String In ComboBox1.Items
                 If itm.Length = maxLen Then
-                    Dim size As New SizeF
-                    size = New SizeF
-                    size = e.Graphics.MeasureString(itm, Me.Font)
+                    Dim size As SizeF = e.Graphics.MeasureString(itm, Me.Font)
                     ComboBox1.Width = CInt(size.Width + 40)
                     ComboBox2.Width = ComboBox1.Width
                     ComboBox3.Width = ComboBox1.Width

@@ -149,7 +149,6 @@ Public Class PannelloStato
 
         PictureBox1_Signal.Image = My.Resources.icons8_connessione_0_30
         PictureBox6_Sim.Image = My.Resources.icons8_sim_card_normal_30
-        PictureBox6_Sim.Image = My.Resources.icons8_sim_card_normal_30
 
         Button1.Enabled = False
         Button2.Enabled = False

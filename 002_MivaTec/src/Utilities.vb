@@ -21,16 +21,14 @@ Module Utilities
         Dim s As String = ""
         If Array Is Nothing Then Return s
         If Array.Length = 0 Then Return s
-        Dim offs = offset
-        Dim leng = length
         ' length is an inclusive last index, clamped to the array end; offset 1 and length 3
         ' decode indices 1 to 3.
-        If leng = -1 Then
-            leng = Array.Length - 1
-        ElseIf leng > Array.Length - 1 Then
-            leng = Array.Length - 1
+        If length = -1 Then
+            length = Array.Length - 1
+        ElseIf length > Array.Length - 1 Then
+            length = Array.Length - 1
         End If
-        For idx As Integer = offs To leng
+        For idx As Integer = offset To length
             Dim c As Byte = Array(idx)
             If c >= &H20 And c <= &H7E Then s &= Chr(c)
             ' CR and LF become spaces, so {&H41, &HD, &H42} gives "A B".

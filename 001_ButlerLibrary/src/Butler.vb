@@ -160,10 +160,10 @@ Public Class Butler
         ''' never share storage.
         ''' </summary>
         Public Sub New()
-            Dim empytypagedata As Byte() = New Byte(63) {}
+            Dim emptypagedata As Byte() = New Byte(63) {}
 
             For i As Integer = 0 To 511
-                myEeprom.Add(New EepromPage(empytypagedata))
+                myEeprom.Add(New EepromPage(emptypagedata))
             Next
 
         End Sub
@@ -224,13 +224,13 @@ Public Class Butler
                     If tmpbuf.Length = 32768 Then
                         If myEeprom Is Nothing Then myEeprom = New List(Of EepromPage)
                         myEeprom.Clear()
-                        Dim empytypagedata As Byte() = New Byte(63) {}
+                        Dim pagedata As Byte() = New Byte(63) {}
 
                         For i As Integer = 0 To 511
                             ' The same scratch array is refilled for each page; FromBytes copies
                             ' it, so pages stay independent.
-                            BlockCopy(tmpbuf, i * 64, empytypagedata, 0, 64)
-                            myEeprom.Add(New EepromPage(empytypagedata))
+                            BlockCopy(tmpbuf, i * 64, pagedata, 0, 64)
+                            myEeprom.Add(New EepromPage(pagedata))
                         Next
                         Return True
                     End If
@@ -488,12 +488,12 @@ Public Class Butler
 
     Private myHiddevice As HidDevice
     Private ReadOnly DeviceLock As New Object
-    Private HidAttacchedflag As Boolean
+    Private HidAttachedFlag As Boolean
     Private ReadEepromFlag As Boolean
     Private WriteEepromFlag As Boolean
     Private WriteEepromBuffer As Byte() = New Byte(32767) {}
     Private WriteFullEepromFlag As Boolean
-    Private mt As Threading.Thread
+    Private LoopThread As Threading.Thread
     Private ThreadStop As Boolean
     Private RelayToggleFlag As Boolean
     Private ReadStatusFlag As Boolean
@@ -593,7 +593,7 @@ Public Class Butler
     ''' <summary>
     ''' Finds the first device with these vendor and product IDs. On Error Resume Next skips any
     ''' error, leaving myHiddevice as found or Nothing. Attach and detach events fire only when
-    ''' HidAttacchedflag changes, so repeated calls raise nothing.
+    ''' HidAttachedFlag changes, so repeated calls raise nothing.
     ''' </summary>
     Private Function CheckHidDevice() As HidSharp.HidDevice
         On Error Resume Next
@@ -604,17 +604,17 @@ Public Class Butler
         myHiddevice = DeviceList.Local.GetHidDevices(vendorID:=&H4D8, productID:=&HF079).FirstOrDefault
 
         If myHiddevice IsNot Nothing Then
-            If HidAttacchedflag = False Then
+            If HidAttachedFlag = False Then
 
-                ' The loop thread is created once. mt is never cleared, so after StopMonitor a
-                ' later attach does not start a new loop.
-                If mt Is Nothing Then
-                    mt = New Threading.Thread(AddressOf MainLoop)
-                    mt.IsBackground = True
-                    mt.Name = "MainLoop"
-                    mt.Priority = Threading.ThreadPriority.Highest
+                ' The loop thread is created once. LoopThread is never cleared, so after
+                ' StopMonitor a later attach does not start a new loop.
+                If LoopThread Is Nothing Then
+                    LoopThread = New Threading.Thread(AddressOf MainLoop)
+                    LoopThread.IsBackground = True
+                    LoopThread.Name = "MainLoop"
+                    LoopThread.Priority = Threading.ThreadPriority.Highest
                     ThreadStop = False
-                    mt.Start()
+                    LoopThread.Start()
                 End If
 
                 _Model = "SMSB-M21T-3G"
@@ -629,11 +629,11 @@ Public Class Butler
                 Raise(UsbAttachedEvent, New Object() {Me, New EventArgs})
 
                 ' Set last, because MainLoop serves requests only once this is True.
-                HidAttacchedflag = True
+                HidAttachedFlag = True
             End If
         Else
-            If HidAttacchedflag = True Then
-                HidAttacchedflag = False
+            If HidAttachedFlag = True Then
+                HidAttachedFlag = False
                 Raise(UsbDetachedEvent, New Object() {Me, New EventArgs})
             End If
         End If
@@ -917,16 +917,16 @@ Public Class Butler
         _SimStatus = buf(7)
 
         'Input Stringa dal buffer       
-        Dim tempString As Byte() = New Byte(15) {}
-        BlockCopy(buf, 8, tempString, 0, 15)
+        Dim tempBytes As Byte() = New Byte(15) {}
+        BlockCopy(buf, 8, tempBytes, 0, 15)
 
-        _Imei = BytestoString(tempString)
+        _Imei = BytestoString(tempBytes)
 
-        BlockCopy(buf, 23, tempString, 0, 15)
-        _Imsi = BytestoString(tempString)
+        BlockCopy(buf, 23, tempBytes, 0, 15)
+        _Imsi = BytestoString(tempBytes)
 
-        BlockCopy(buf, 38, tempString, 0, 15)
-        _Smsc = BytestoString(tempString)
+        BlockCopy(buf, 38, tempBytes, 0, 15)
+        _Smsc = BytestoString(tempBytes)
 
         _SignalStrength = buf(53)
         _SignalQuality = buf(54)
@@ -1141,7 +1141,7 @@ Public Class Butler
 
     Public ReadOnly Property IsConnected As Boolean
         Get
-            Return HidAttacchedflag
+            Return HidAttachedFlag
         End Get
     End Property
 
@@ -1163,9 +1163,9 @@ Public Class Butler
     ''' Shows page 0 as hex in a message box.
     ''' </summary>
     Public Async Sub LeggiImeiPin()
-        Dim str As ReadEepromResult = Await HidReadEeprom(0)
-        If str.Success Then
-            MsgBox(BitConverter.ToString(str.EepromPageData))
+        Dim result As ReadEepromResult = Await HidReadEeprom(0)
+        If result.Success Then
+            MsgBox(BitConverter.ToString(result.EepromPageData))
         End If
     End Sub
 
@@ -1213,7 +1213,7 @@ Public Class Butler
     ''' Runs as an Async Sub on the thread started in CheckHidDevice. That thread has no
     ''' synchronization context, so after the first Await the loop continues on thread-pool threads,
     ''' and the name and priority set on the thread no longer apply. Public methods only set flags,
-    ''' and this loop serves them only while HidAttacchedflag is True. A flag set while detached
+    ''' and this loop serves them only while HidAttachedFlag is True. A flag set while detached
     ''' stays pending until the device is seen again.
     ''' </summary>
     Private Async Sub MainLoop()
@@ -1225,7 +1225,7 @@ Public Class Butler
         CheckHidDevice()
         CheckBootDevice()
         Do Until ThreadStop
-            If HidAttacchedflag Then
+            If HidAttachedFlag Then
 
                 ' Toggling sets ReadStatusFlag, so the status block below reads the new relay
                 ' state in the same pass.
@@ -1260,7 +1260,7 @@ Public Class Butler
                     While i < 512
                         timeout = 0
                         Do
-                            If HidAttacchedflag = False Then
+                            If HidAttachedFlag = False Then
                                 result.Success = False
                                 ' The last page read must not stand for this one.
                                 tmpR = New ReadEepromResult(False)
@@ -1306,7 +1306,7 @@ Public Class Butler
 
                     Dim sw As New Stopwatch : sw.Start()
                     For i As Integer = startingpoint To 322
-                        If HidAttacchedflag = False Then Exit For
+                        If HidAttachedFlag = False Then Exit For
                         Thread.Sleep(5)
                         ' Page i comes from buffer offset i*64 and lands at buffer(1), leaving the
                         ' report ID at index 0.
@@ -1333,7 +1333,7 @@ Public Class Butler
                     While i < 511
                         timeout = 0
                         Do
-                            If HidAttacchedflag = False Then
+                            If HidAttachedFlag = False Then
                                 result.Success = False
                                 ' The last page read must not stand for this one.
                                 tmpR = New ReadEepromResult(False)

@@ -71,7 +71,7 @@ Friend Class DialogThermostat
         End Try
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles ButtonOnOff.Click
+    Private Sub ButtonOnOff_Click(sender As Object, e As EventArgs) Handles ButtonOnOff.Click
         TrackBar1.Value = 0
         ' Setting Value in code raises no Scroll, so the label is refreshed by hand.
         TrackBar1_Scroll(sender, e)

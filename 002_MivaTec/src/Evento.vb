@@ -7,7 +7,7 @@ Friend Class Evento
         Input
     End Enum
 
-    Private _eve As EventTypes
+    Private _EventType As EventTypes
     Dim LocStrings() As String
     Private _Localization As LocalizationXml.LocaleLanguages
     Private Const Tmax As Integer = 80
@@ -75,13 +75,13 @@ Friend Class Evento
 
     Private Sub MeasureStringMin(e As System.Windows.Forms.PaintEventArgs)
         Try
-            Dim lenth(ComboBox1.Items.Count - 1) As Integer
+            Dim lengths(ComboBox1.Items.Count - 1) As Integer
 
             For i = 0 To ComboBox1.Items.Count - 1
-                lenth(i) = ComboBox1.Items(i).ToString.Length
+                lengths(i) = ComboBox1.Items(i).ToString.Length
 
             Next
-            Dim maxLen = lenth.Max
+            Dim maxLen = lengths.Max
 
             For Each itm As String In ComboBox1.Items
                 If itm.Length = maxLen Then
@@ -143,7 +143,7 @@ Friend Class Evento
 
     Public Property EventType() As EventTypes
         Get
-            Return _eve
+            Return _EventType
         End Get
         Set(ByVal value As EventTypes)
             ComboBox1.Items.Clear()
@@ -237,7 +237,7 @@ Friend Class Evento
 
             End Select
 
-            _eve = value
+            _EventType = value
         End Set
     End Property
 

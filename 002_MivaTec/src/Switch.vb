@@ -26,7 +26,7 @@ Public Class Switch
     Public Event SwitchChanged(ByVal sender As System.Object,
                                 ByRef e As EventArgs)
 
-    Dim mauseisover As Boolean
+    Dim mouseIsOver As Boolean
 
     Sub New()
 
@@ -82,13 +82,13 @@ Public Class Switch
     End Sub
 
     Private Sub Switch_MouseHover(sender As Object, e As EventArgs) Handles Me.MouseHover, Me.MouseMove
-        mauseisover = True
+        mouseIsOver = True
         ' The image swap waits for the timer tick.
         Timer1.Start()
     End Sub
 
     Private Sub Switch_MouseLeave(sender As Object, e As EventArgs) Handles Me.MouseLeave
-        mauseisover = False
+        mouseIsOver = False
         Timer1.Start()
     End Sub
 
@@ -101,7 +101,7 @@ Public Class Switch
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
-        If mauseisover = True Then
+        If mouseIsOver = True Then
             If Swstat = False Then
                 currentImage = ImageOffHigh
             Else

@@ -13,14 +13,14 @@ namespace Skins
             ZaldatoTraffic
         }
 
-        private Skins _default_skin;
+        private Skins _current_skin;
 
         public Skin()
         {
             // Only the backing field is set here; SetSkinIcons is not called. Until SetSkin is
             // assigned once, Logo, icons, images and all colours stay null or Color.Empty
             // (transparent), even though ProductName and CompanyName already report Evdenia.
-            _default_skin = Skins.Evdenia;
+            _current_skin = Skins.Evdenia;
         }
 
         /// <summary>
@@ -31,13 +31,13 @@ namespace Skins
         {
             get
             {
-                return _default_skin;
+                return _current_skin;
             }
             set
             {
                 // The field is written before SetSkinIcons runs. Assigning the same skin again
                 // still reloads every image and colour from resources.
-                _default_skin = value;
+                _current_skin = value;
                 SetSkinIcons(value);
             }
         }
